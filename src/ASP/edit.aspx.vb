@@ -13,6 +13,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class admin_securityadmins_edit_aspx
         Inherits Global.admin_securityadmins_edit
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' Shared across instances, so the file dependency list is built on the first construction
