@@ -13,6 +13,7 @@ Public Class Site
     Implements IDisposable
 
     Public Shared ReadOnly Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "src"))
+    Private Shared ReadOnly Database As String = Path.Combine(Root, "App_Data", "Security.db")
     Public ReadOnly Port As String = If(Environment.GetEnvironmentVariable("SECURITY_TEST_PORT"), "8081")
     Private ReadOnly _server As Process
 
@@ -32,8 +33,7 @@ Public Class Site
         "PS High Availability Nodes"}
 
     Public Sub New()
-        Dim database As String = Path.Combine(Root, "App_Data", "Security.db")
-        File.Delete(database)
+        File.Delete(Database)
         Execute(File.ReadAllText(Path.Combine(Root, "App_Data", "schema.sql")))
         _server = Process.Start(New ProcessStartInfo("mono", """" + Path.Combine(Root, "bin", "WebServer.exe") + """ """ + Root + """ " + Port) With {.UseShellExecute = False})
         Dim waited As Stopwatch = Stopwatch.StartNew()
@@ -48,7 +48,7 @@ Public Class Site
     End Sub
 
     Public Sub Execute(ByVal sql As String, ByVal ParamArray values() As Object)
-        Using connection As New SqliteConnection("Data Source=" + Path.Combine(Root, "App_Data", "Security.db"))
+        Using connection As New SqliteConnection("Data Source=" + Database)
             connection.Open()
             Using command As New SqliteCommand(sql, connection)
                 For i As Integer = 0 To values.Length - 1
@@ -60,7 +60,7 @@ Public Class Site
     End Sub
 
     Public Function Roles(ByVal securityAdminID As Integer) As String
-        Using connection As New SqliteConnection("Data Source=" + Path.Combine(Root, "App_Data", "Security.db"))
+        Using connection As New SqliteConnection("Data Source=" + Database)
             connection.Open()
             Using command As New SqliteCommand("SELECT Roles FROM SecurityAdmins WHERE SecurityAdminID = " + securityAdminID.ToString(), connection)
                 Return CStr(command.ExecuteScalar())
