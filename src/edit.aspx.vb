@@ -135,11 +135,11 @@ Partial Class admin_securityadmins_edit
         ' comparison converts the string to a number, so 3 matches "3".
         If Session("ValidStatus") = "4" Then
             RadTreeView1.FindNodeByValue(NodeName).Enabled = False
-            CType(RadTreeView1.FindNodeByValue(NodeName), ControlItem).ForeColor = Color.DarkGray
+            RadTreeView1.FindNodeByValue(NodeName).ForeColor = Color.DarkGray
             RadTreeView1.FindNodeByValue(NodeName).ToolTip = "You must click on Password Reset Portal Administration and complete the initial Setup Wizard"
         ElseIf Session("ValidStatus") = "3" Then
             RadTreeView1.FindNodeByValue(NodeName).Enabled = False
-            CType(RadTreeView1.FindNodeByValue(NodeName), ControlItem).ForeColor = Color.DarkGray
+            RadTreeView1.FindNodeByValue(NodeName).ForeColor = Color.DarkGray
             RadTreeView1.FindNodeByValue(NodeName).ToolTip = "Your subscription to this module has expired, preventing access to these menus"
         End If
 
