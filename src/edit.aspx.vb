@@ -157,10 +157,7 @@ Partial Class admin_securityadmins_edit
     ''' </summary>
     Public Sub PopulateFields()
 
-        Dim ErrorText As String = ""
-        Dim dt As DataTable = New DataTable
-
-        dt = SecurityAdmin.QuerySecurityAdmins(Session("SecurityAdminID"), "")
+        Dim dt As DataTable = SecurityAdmin.QuerySecurityAdmins(Session("SecurityAdminID"), "")
         ' Redirecting with endResponse False lets the rest of Page_Load still run after this,
         ' including DisableNodes and the own-record checks.
         If dt.Rows.Count = 0 Then
@@ -175,14 +172,11 @@ Partial Class admin_securityadmins_edit
 
                 UserSGLabel.Text = dr("UserSecurityGroup").ToString()
 
-                Dim stringSplit = New Char(0) {}
-                stringSplit(0) = ":"c
-
                 ' Roles is a colon-separated list of 45 flags, positions 0 to 44, each "1" or "0",
                 ' for example "1:0:1:...". A string with fewer than 45 parts throws
                 ' IndexOutOfRangeException at the first missing index. An empty part makes CBool
                 ' throw InvalidCastException.
-                Dim Roles() As String = dr("Roles").ToString.Split(stringSplit)
+                Dim Roles() As String = dr("Roles").ToString.Split(":"c)
                 RadTreeView1.FindNodeByValue("PS Account Discovery").Checked = CBool(Roles(0))
                 RadTreeView1.FindNodeByValue("PS Active Directory Domains").Checked = CBool(Roles(1))
                 RadTreeView1.FindNodeByValue("PS Auditing").Checked = CBool(Roles(2))
