@@ -246,7 +246,7 @@ Partial Class admin_securityadmins_edit
         Dim PSAuditing As String = ""
         Dim PSAuditingGraphs As String = ""
         Dim PSAuthorizedWebServers As String = ""
-        Dim PSBackupsandUpgrades As String = ""
+        Dim PSBackupsAndUpgrades As String = ""
         Dim PSBadPasswords As String = ""
         Dim PSBrowserExtensionSettings As String = ""
         Dim PSEmailNotificationGroups As String = ""
@@ -256,7 +256,7 @@ Partial Class admin_securityadmins_edit
         Dim PSErrorConsole As String = ""
         Dim PSExportAllPasswords As String = ""
         Dim PSHostTypesOperatingSystems As String = ""
-        Dim PSImagesandAccountTypes As String = ""
+        Dim PSImagesAndAccountTypes As String = ""
         Dim PSLicenseInformation As String = ""
         Dim PSMenuAccess As String = ""
         Dim PSPasswordFolders As String = ""
@@ -283,7 +283,7 @@ Partial Class admin_securityadmins_edit
         PSAuditing = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS Auditing").Checked), String)
         PSAuditingGraphs = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS Auditing Graphs").Checked), String)
         PSAuthorizedWebServers = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS Authorized Web Servers").Checked), String)
-        PSBackupsandUpgrades = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS Backups and Upgrades").Checked), String)
+        PSBackupsAndUpgrades = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS Backups and Upgrades").Checked), String)
         PSBadPasswords = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS Bad Passwords").Checked), String)
         PSBrowserExtensionSettings = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS Browser Extension Settings").Checked), String)
         PSEmailNotificationGroups = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS Email Notification Groups").Checked), String)
@@ -293,7 +293,7 @@ Partial Class admin_securityadmins_edit
         PSErrorConsole = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS Error Console").Checked), String)
         PSExportAllPasswords = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS Export All Passwords").Checked), String)
         PSHostTypesOperatingSystems = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS Host Types & Operating Systems").Checked), String)
-        PSImagesandAccountTypes = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS Images and Account Types").Checked), String)
+        PSImagesAndAccountTypes = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS Images and Account Types").Checked), String)
         PSLicenseInformation = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS License Information").Checked), String)
         PSMenuAccess = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS Menu Access").Checked), String)
         PSPasswordFolders = CType(Convert.ToInt32(RadTreeView1.FindNodeByValue("PS Password Folders").Checked), String)
