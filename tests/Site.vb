@@ -62,7 +62,8 @@ Public Class Site
     Public Function Roles(ByVal securityAdminID As Integer) As String
         Using connection As New SqliteConnection("Data Source=" + Database)
             connection.Open()
-            Using command As New SqliteCommand("SELECT Roles FROM SecurityAdmins WHERE SecurityAdminID = " + securityAdminID.ToString(), connection)
+            Using command As New SqliteCommand("SELECT Roles FROM SecurityAdmins WHERE SecurityAdminID = @p0", connection)
+                command.Parameters.AddWithValue("@p0", securityAdminID)
                 Return CStr(command.ExecuteScalar())
             End Using
         End Using
