@@ -29,8 +29,6 @@ Public Class EditPageTests
         Return tag.Contains("stLink2_Disabled") AndAlso Not tag.Contains("href")
     End Function
 
-    ' Jobs
-
     <Fact>
     Public Sub OpenTicksEachRoleFromItsFlag()
         OpenBob()
@@ -77,8 +75,6 @@ Public Class EditPageTests
         _browser.Post("SaveButton", group1.Concat({"RS Site Locations"}).ToArray())
         Assert.Equal(Site.Flags("RS Site Locations", "PR Auditing", "PR Password Policies"), _site.Roles(2))
     End Sub
-
-    ' Rules the jobs rest on
 
     <Fact>
     Public Sub RoleGateLetsInOnlySecurityAdministrators()
